@@ -9,7 +9,7 @@ Namespace My
         ' Does what the forms read before Main loads: the program's folder, the settings of an
         ' earlier version, and the language file.
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
-            startPath = System.Windows.Forms.Application.StartupPath
+            startPath = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.Location)
             If Not My.Settings.upgraded Then
                 My.Settings.Upgrade()
                 My.Settings.upgraded = True

@@ -141,7 +141,7 @@ Module Ui
         Do
             tv.SelectedNode = n
             If n.Name = path Then Return n
-            MainForm.tsmiReloadSel.PerformClick()
+            Click(MainForm.tsmiReloadSel)
             n = n.Nodes.Cast(Of TreeNode).First(Function(c) (path & "/").StartsWith(c.Name & "/"))
         Loop
     End Function
@@ -149,6 +149,16 @@ Module Ui
     ' Raises a control's event as the user's click or key would.
     Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
         target.GetType.GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {e})
+    End Sub
+
+    ' Clicks a toolbar or menu item as the mouse does: a drop-down's item clicks itself, and the
+    ' toolbar and context menu report the click of theirs.
+    Sub Click(ByVal item As ToolStripItem)
+        If TypeOf item.OwnerItem Is ToolStripDropDownItem Then
+            item.PerformClick()
+        Else
+            Raise(item.Owner, "OnItemClicked", New ToolStripItemClickedEventArgs(item))
+        End If
     End Sub
 
     ' The tree node whose key is the path.

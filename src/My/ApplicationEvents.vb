@@ -14,6 +14,11 @@ Namespace My
                 My.Settings.Upgrade()
                 My.Settings.upgraded = True
             End If
+            ' Mono saves a setting that still holds its default as an empty value, so the default is
+            ' lost on the next start; setting each one to its value keeps it.
+            For Each p As System.Configuration.SettingsProperty In My.Settings.Properties
+                My.Settings(p.Name) = My.Settings(p.Name)
+            Next
             If My.Settings.lang = "" Then
                 Select Case Globalization.CultureInfo.CurrentUICulture.Name
                     Case "zh-CN" : My.Settings.lang = "sc"

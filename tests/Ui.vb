@@ -10,6 +10,8 @@ Module Ui
     Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents tmr As Windows.Forms.Timer
     Private host As Control
+    ' What went wrong inside an answer, for the test to report.
+    Private failure As Exception
     Private ReadOnly bin As String = Path.GetTempPath & "1tree-opener"
 
     Private Class TestApp
@@ -42,15 +44,18 @@ Module Ui
             host.Invoke(Sub() Start())
         End If
         Dim err As Exception = Nothing
-        host.Invoke(Sub()
-                        Try
-                            body()
-                        Catch ex As Exception
-                            err = ex
-                        End Try
-                        tmr.Stop()
-                        answers.Clear()
-                    End Sub)
+        Dim done As IAsyncResult = host.BeginInvoke(Sub()
+                                                        failure = Nothing
+                                                        Try
+                                                            body()
+                                                        Catch ex As Exception
+                                                            err = ex
+                                                        End Try
+                                                        tmr.Stop()
+                                                        answers.Clear()
+                                                        If failure IsNot Nothing Then err = failure
+                                                    End Sub)
+        If Not done.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("A dialog was left open.")
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
     End Sub
 
@@ -85,6 +90,7 @@ Module Ui
     ' Answers the next modal dialogs in order.
     Sub Answer(ByVal ParamArray acts As Action(Of Form)())
         Seen.Clear()
+        answered.Clear()
         For Each a As Action(Of Form) In acts
             answers.Enqueue(a)
         Next
@@ -96,7 +102,12 @@ Module Ui
             If answers.Count > 0 AndAlso f.Modal AndAlso f.Visible AndAlso answered.Add(f) Then
                 Dim text As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Seen.Add(If(text Is Nothing, f.Text, text.GetValue(f)))
-                answers.Dequeue()(f)
+                Try
+                    answers.Dequeue()(f)
+                Catch ex As Exception
+                    failure = ex
+                    f.Close()
+                End Try
                 Exit For
             End If
         Next

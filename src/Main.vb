@@ -530,6 +530,15 @@ Err:
         End If
     End Sub
 
+    Private Sub Me_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If Not startPath Like "*Debug" Then On Error Resume Next
+        ' Mono does not hand the context menu's shortcut keys to its items, so the form routes
+        ' them as if the item were clicked. Where the menu takes them, this event is not raised.
+        For Each tsmi As ToolStripMenuItem In cms.Items.OfType(Of ToolStripMenuItem)()
+            If tsmi.ShortcutKeys = e.KeyData Then cms_ItemClicked(cms, New ToolStripItemClickedEventArgs(tsmi))
+        Next
+    End Sub
+
     Public Sub WaitPrompt(ByVal prompt As String)
         If Not startPath Like "*Debug" Then On Error Resume Next
         Cursor.Current = Cursors.WaitCursor

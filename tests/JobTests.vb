@@ -138,21 +138,23 @@ Public Class JobTests
         Run(Sub()
                 Dim m As Main = MainForm()
                 Dim s As My.MySettings = My.MySettings.Default
+                ' The addresses are the settings' defaults, kept through a save and a new load.
+                Dim address As Func(Of String, String) = Function(name) s.Properties(name).DefaultValue
                 s.Save()
                 s.Reload()
                 Try
                     s.lang = "de"
                     Click(m.tsmiHelp)
-                    Assert.Equal(s.u_usage_de, Opened())
+                    Assert.Equal(address("u_usage_de"), Opened())
                     m.tsslGoPro.PerformClick()
-                    Assert.Equal(s.u_gopro_de, Opened())
+                    Assert.Equal(address("u_gopro_de"), Opened())
                     s.lang = "fr"
                     Click(m.tsmiAllFree)
-                    Assert.Equal(s.u_free_fr, Opened())
+                    Assert.Equal(address("u_free_fr"), Opened())
                     Click(m.tsmiHelp)
-                    Assert.Equal(s.u_usage, Opened())
+                    Assert.Equal(address("u_usage"), Opened())
                     m.tsslDonate.PerformClick()
-                    Assert.Equal(s.u_donate, Opened())
+                    Assert.Equal(address("u_donate"), Opened())
                 Finally
                     s.lang = "en"
                 End Try
@@ -161,9 +163,9 @@ Public Class JobTests
                            Assert.Equal(ML("version") & "7.0 (" & ML("build") & "078)", a.lVer.Text)
                            Assert.StartsWith(ML("copyright") & copyright, a.lCopyright.Text)
                            Raise(a.pbProdLogo, "OnClick", EventArgs.Empty)
-                           Assert.Equal(s.u_home, Opened())
+                           Assert.Equal(address("u_home"), Opened())
                            Raise(a.pbCompLogo, "OnClick", EventArgs.Empty)
-                           Assert.Equal(s.u_company, Opened())
+                           Assert.Equal(address("u_company"), Opened())
                            f.Close()
                        End Sub)
                 Click(m.tsmiAbout)

@@ -29,6 +29,7 @@ Public Class LangTests
                     Assert.Equal(de("LANG_TEXT")("rb_1tb").InnerText, m.tsbRecycle.ToolTipText)
                     Assert.Equal(de("LANG_TEXT")("recycle_menu").InnerText, m.tsmiRecycle.Text)
                     Assert.Equal(de("LANG_TEXT")("check_new").InnerText, m.tsmiCheckVersion.Text)
+                    My.MySettings.Default.Reload()
                     Assert.Equal("de", My.MySettings.Default.lang)
                     Assert.Equal({"Deutsch"}, m.tsddbLang.DropDownItems.OfType(Of ToolStripMenuItem).Where(Function(i) i.Checked).Select(Function(i) i.Text))
                 Finally

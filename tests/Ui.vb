@@ -60,6 +60,8 @@ Module Ui
     End Sub
 
     Private Sub Start()
+        ' The folders below HOME are wiped, so only a HOME of the tests' own is taken.
+        If Path.GetFileName(Home) <> "1tree-test-home" Then Throw New InvalidOperationException("Run the tests with HOME=/tmp/1tree-test-home, as the README says.")
         For Each d As String In Directory.GetFileSystemEntries(Home)
             If Directory.Exists(d) Then Directory.Delete(d, True) Else File.Delete(d)
         Next

@@ -74,6 +74,7 @@ Module Ui
         MakeFiles(Home & "/Downloads", 50)
         ' The desktop's opener is a script of the test's own, which notes what it was handed.
         Directory.CreateDirectory(bin)
+        File.Delete(bin & "/opened")
         File.WriteAllText(bin & "/xdg-open", "#!/bin/sh" & vbLf & "echo ""$1"" >> " & bin & "/opened" & vbLf)
         Process.Start("chmod", "+x " & bin & "/xdg-open").WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))

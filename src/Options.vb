@@ -37,11 +37,13 @@ Public Class Options
         My.Settings.cd = chkCD.Checked
         My.Settings.net = chkNet.Checked
         My.Settings.Save()
-        SetTreeFont(My.Settings.fontName, My.Settings.fontSize)
-        AdjustToolbar(My.Settings.toolbarLocation)
+        ' Me_Load applies the font and toolbar position itself when it rebuilds the tree.
         If rebuild Then
             Main.tv.Nodes.Clear()
             Main.Me_Load(Main, New EventArgs)
+        Else
+            SetTreeFont(My.Settings.fontName, My.Settings.fontSize)
+            AdjustToolbar(My.Settings.toolbarLocation)
         End If
     End Sub
 End Class

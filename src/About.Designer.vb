@@ -76,7 +76,7 @@ Partial Class About
         'bOK
         '
         Me.bOK.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.bOK.Location = New System.Drawing.Point(462, 1000)
+        Me.bOK.Location = New System.Drawing.Point(462, 137)
         Me.bOK.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
         Me.bOK.Name = "bOK"
         Me.bOK.Size = New System.Drawing.Size(66, 27)

@@ -299,9 +299,9 @@ Public Class Main
         ' A cancelled dialog leaves SelectedPath empty.
         If diag.SelectedPath.Length < 1 Then Exit Sub
 
-        ' This refuses a target inside the source itself. Copying "d:\a" into "d:\a\b" matches
-        ' "d:\a\*".
-        If diag.SelectedPath.ToLower Like tv.SelectedNode.Name.ToLower & "\*" Then
+        ' This refuses a target inside the source itself. Copying "d:\a" into "d:\a\b" starts
+        ' with "d:\a\".
+        If diag.SelectedPath.ToLower.StartsWith(tv.SelectedNode.Name.ToLower & Path.DirectorySeparatorChar) Then
             MsgBox(ML("cannot_copy") & vbCrLf & tv.SelectedNode.Name & " -> " & diag.SelectedPath, MsgBoxStyle.Exclamation)
             Exit Sub
         End If
@@ -376,7 +376,7 @@ Public Class Main
         If diag.SelectedPath.Length < 1 Then Exit Sub
 
         ' As in copying, a target inside the source folder is refused.
-        If diag.SelectedPath.ToLower Like tv.SelectedNode.Name.ToLower & "\*" Then
+        If diag.SelectedPath.ToLower.StartsWith(tv.SelectedNode.Name.ToLower & Path.DirectorySeparatorChar) Then
             MsgBox(ML("cannot_move") & vbCrLf & tv.SelectedNode.Name & " -> " & diag.SelectedPath, MsgBoxStyle.Exclamation)
             Exit Sub
         End If

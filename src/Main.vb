@@ -234,14 +234,13 @@ Public Class Main
         End If
 
         If FileExists(tv.SelectedNode.Name) Then
-            ' In the FileSystemObject drive types, 4 is a CD-ROM drive, so read-only media are
-            ' refused.
-            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            ' Items on a CD-ROM drive are read-only, so they are refused.
+            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
         ElseIf DirectoryExists(tv.SelectedNode.Name) Then
-            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -343,8 +342,7 @@ Public Class Main
 
         ' If the target folder is shown in the tree, its children are rebuilt so the copy appears.
         ' The search covers all levels, and read-only drives are left alone.
-        Dim drvType As IWshRuntimeLibrary.DriveTypeConst = New IWshRuntimeLibrary.FileSystemObject().GetFolder(diag.SelectedPath).Drive.DriveType
-        If drvType <> 4 Then
+        If New IWshRuntimeLibrary.FileSystemObject().GetFolder(diag.SelectedPath).Drive.DriveType <> IWshRuntimeLibrary.DriveTypeConst.CDRom Then
             Dim tn As TreeNode() = tv.Nodes.Find(diag.SelectedPath, True)
             If tn.Length > 0 Then
                 tn(0).Nodes.Clear()
@@ -360,12 +358,12 @@ Public Class Main
         End If
 
         If FileExists(tv.SelectedNode.Name) Then
-            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
         ElseIf DirectoryExists(tv.SelectedNode.Name) Then
-            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
@@ -420,8 +418,7 @@ Public Class Main
         End If
 
         ' This refreshes the target folder's node so the moved item shows there too.
-        Dim drvType As IWshRuntimeLibrary.DriveTypeConst = New IWshRuntimeLibrary.FileSystemObject().GetFolder(diag.SelectedPath).Drive.DriveType
-        If drvType <> 4 Then
+        If New IWshRuntimeLibrary.FileSystemObject().GetFolder(diag.SelectedPath).Drive.DriveType <> IWshRuntimeLibrary.DriveTypeConst.CDRom Then
             Dim tn As TreeNode() = tv.Nodes.Find(diag.SelectedPath, True)
             If tn.Length > 0 Then
                 tn(0).Nodes.Clear()
@@ -438,12 +435,12 @@ Public Class Main
 
         If Not CheckExisting(tv.SelectedNode) Then Exit Sub
         If FileExists(tv.SelectedNode.Name) Then
-            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            If New IWshRuntimeLibrary.FileSystemObject().GetFile(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If
         ElseIf DirectoryExists(tv.SelectedNode.Name) Then
-            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = 4 Then
+            If New IWshRuntimeLibrary.FileSystemObject().GetFolder(tv.SelectedNode.Name).Drive.DriveType = IWshRuntimeLibrary.DriveTypeConst.CDRom Then
                 MsgBox(ML("rom") & vbCrLf & tv.SelectedNode.Name, MsgBoxStyle.Exclamation)
                 Exit Sub
             End If

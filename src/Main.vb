@@ -15,7 +15,7 @@ Public Class Main
             ' Arguments are compared as y then x, so larger sizes sort first. With x.Tag = 100 and
             ' y.Tag = 500 the result is positive and x goes after y. Every node Tag must convert
             ' to Long, including the numeric strings stored for files.
-            Return Decimal.Compare(New Decimal(CType(CType(y, TreeNode).Tag, Long)), New Decimal(CType(CType(x, TreeNode).Tag, Long)))
+            Return CLng(CType(y, TreeNode).Tag).CompareTo(CLng(CType(x, TreeNode).Tag))
         End Function
     End Class
     Public Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -135,26 +135,26 @@ Public Class Main
             ' Children load only once. Reload paths clear Nodes before calling this handler again.
             ' CheckExisting removes the node if its path has vanished.
             If CheckExisting(e.Node) AndAlso e.Node.Nodes.Count <= 0 Then
-                Dim subDirs As IWshRuntimeLibrary.Folder = New IWshRuntimeLibrary.FileSystemObject().GetFolder(e.Node.Name)
+                Dim folder As IWshRuntimeLibrary.Folder = New IWshRuntimeLibrary.FileSystemObject().GetFolder(e.Node.Name)
 
-                Dim drvInfo As String = String.Empty
-                Dim drvSpace As String = String.Empty
+                Dim sizeText As String = String.Empty
+                Dim sizeTag As String = String.Empty
                 ' Reading the counts forces the folder to be enumerated. A folder that cannot be
                 ' read throws here, and the handler leaves before WaitPrompt disables the form.
                 Try
-                    Dim subCount As Integer = subDirs.SubFolders.Count
+                    Dim subCount As Integer = folder.SubFolders.Count
                 Catch ex As Exception
                     Exit Sub
                 End Try
                 Try
-                    Dim fileCount As Integer = subDirs.Files.Count
+                    Dim fileCount As Integer = folder.Files.Count
                 Catch ex As Exception
                     Exit Sub
                 End Try
 
                 WaitPrompt(ML("computing"))
 
-                For Each dir As IWshRuntimeLibrary.Folder In subDirs.SubFolders
+                For Each dir As IWshRuntimeLibrary.Folder In folder.SubFolders
                     ' Paths of three characters or fewer, such as a drive root "C:\", are not
                     ' listed as subfolders.
                     If dir.Path.Length < 4 Then Continue For
@@ -167,21 +167,21 @@ Public Class Main
                     e.Node.Nodes.Add(newTn)
                 Next
 
-                For Each file As IWshRuntimeLibrary.File In subDirs.Files
+                For Each file As IWshRuntimeLibrary.File In folder.Files
                     ' Reading Size can fail for some files; such a file is then listed as 0 bytes
                     ' with a Tag of "0".
                     Try
-                        drvInfo = IntelligentSize(CLng(file.Size))
-                        drvSpace = file.Size.ToString
+                        sizeText = IntelligentSize(CLng(file.Size))
+                        sizeTag = file.Size.ToString
                     Catch ex As Exception
-                        drvInfo = "0" & ML("byte")
-                        drvSpace = "0"
+                        sizeText = "0" & ML("byte")
+                        sizeTag = "0"
                     End Try
 
-                    Dim newTn As New TreeNode(file.Name & " " & My.Settings.separator & " " & drvInfo, 2, 2)
+                    Dim newTn As New TreeNode(file.Name & " " & My.Settings.separator & " " & sizeText, 2, 2)
                     ' The file size is stored as a string, unlike the Long stored for folders and
                     ' drives. SizeSorter converts both.
-                    newTn.Tag = drvSpace
+                    newTn.Tag = sizeTag
                     newTn.Name = file.Path
                     e.Node.Nodes.Add(newTn)
                 Next

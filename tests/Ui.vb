@@ -31,16 +31,23 @@ Module Ui
         If host Is Nothing Then
             Dim ready As New ManualResetEvent(False)
             Dim t As New Thread(Sub()
-                                    host = New Control
-                                    host.CreateControl()
-                                    tmr = New Windows.Forms.Timer With {.Interval = 100}
+                                    Try
+                                        host = New Control
+                                        host.CreateControl()
+                                        tmr = New Windows.Forms.Timer With {.Interval = 100}
+                                    Catch ex As Exception
+                                        failure = ex
+                                        host = Nothing
+                                    End Try
                                     ready.Set()
-                                    Application.Run()
+                                    If host IsNot Nothing Then Application.Run()
                                 End Sub)
             t.SetApartmentState(ApartmentState.STA)
             t.IsBackground = True
             t.Start()
             ready.WaitOne()
+            ' Without a display the UI thread cannot start; the test says why instead of waiting.
+            If host Is Nothing Then Throw New InvalidOperationException("Windows Forms did not start.", failure)
             host.Invoke(Sub() Start())
         End If
         Dim err As Exception = Nothing
